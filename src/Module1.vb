@@ -6,6 +6,9 @@ Module Module1
     Public DS As New DataSet
     Public DA As OleDbDataAdapter
     Public lokasidata As String
+    Sub Main()
+        konek()
+    End Sub
     Public Sub konek()
         ' The relative data source resolves against the current working directory.
         lokasidata = "provider=microsoft.jet.oledb.4.0;data source=dbagil.mdb"
