@@ -15,8 +15,12 @@ Module Module1
         conn = New OleDbConnection(lokasidata)
         If conn.State = ConnectionState.Closed Then
             ' Open throws on failure, so this message appears only after success.
-            conn.Open()
-            MsgBox("terhubung")
+            Try
+                conn.Open()
+                MsgBox("terhubung")
+            Catch
+                MsgBox("tdk terhubung")
+            End Try
         Else
             MsgBox("tdk terhubung")
 

@@ -16,8 +16,15 @@ Public Class KonekTests
     End Sub
 
     <Fact>
-    Public Sub KonekThrowsWithoutDbagil()
+    Public Sub KonekSaysTdkTerhubungWithoutDbagil()
         Directory.SetCurrentDirectory(Path.GetTempPath())
-        Assert.ThrowsAny(Of Exception)(Sub() Module1.konek())
+        Dim shown As Boolean = False
+        Dim closer As New Timer With {.Interval = 500}
+        AddHandler closer.Tick, Sub() If Application.OpenForms.Count > 0 Then shown = True : Application.OpenForms(0).Close()
+        closer.Start()
+        Module1.konek()
+        closer.Stop()
+        Assert.True(shown)
+        Assert.Equal(ConnectionState.Closed, Module1.conn.State)
     End Sub
 End Class
